@@ -6,7 +6,7 @@ Imports MinoLix.Web.Views
 Imports MinoLix.Web.Presenters
 Imports MinoLix.Web.UI
 
-Partial Class mobile_CydeTec_user_mailfaxreceipt
+Partial Public Class mobile_CydeTec_user_mailfaxreceipt
     Inherits BasePage
     Implements IMembershipView, IReceiptView, System.Web.SessionState.IRequiresSessionState
 
