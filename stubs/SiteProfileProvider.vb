@@ -2,7 +2,7 @@
 ' Profiles table of the site's database. Members that no job calls throw NotSupportedException.
 Imports MinoLix.Web.Presenters
 
-Public Class SqliteProfileProvider
+Public Class SiteProfileProvider
     Inherits ProfileProvider
 
     Public Overrides Property ApplicationName As String
