@@ -48,7 +48,7 @@ Partial Public Class mobile_CydeTec_user_mailfaxreceipt
 
             'cart ID
             If Profile.CartID > 0 Then
-                Me.CartID = Integer.Parse(Profile.CartID)
+                Me.CartID = Profile.CartID
             Else
                 Me.CartID = 0
             End If
@@ -66,7 +66,7 @@ Partial Public Class mobile_CydeTec_user_mailfaxreceipt
             End If
 
             If Profile.SubmissionID > 0 Then
-                Me.SubmissionID = Integer.Parse(Profile.SubmissionID)
+                Me.SubmissionID = Profile.SubmissionID
             Else
                 Me.SubmissionID = 0
             End If
