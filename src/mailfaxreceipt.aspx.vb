@@ -173,7 +173,7 @@ Partial Public Class mobile_CydeTec_user_mailfaxreceipt
         user = New UserLogin
         user.LoginName = Page.User.Identity.Name
         user.LoginStatus = UserLogin.Status.Success   ' have to pass this because when a user is automatically logged in
-        ' the UserLogin object's LoginStatus is UnVerifiedLogin3  
+        ' the UserLogin object's LoginStatus is UnVerifiedLogin
         ' This call will prefill the Registration UI with existing data
         Me.membershipPresenter.GetExistingUserInformation(user)
         ' now get the users' submission information
