@@ -28,11 +28,11 @@ Partial Public Class mobile_CydeTec_user_mailfaxreceipt
 #End Region
 
 #Region " Event Methods "
-    Protected Sub Obsalia_User_OnlineReceipt_Error(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Error
+    Protected Sub Obsalia_User_MailFaxReceipt_Error(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Error
         ' do nothing
 
     End Sub
-    Protected Sub Obsalia_User_OnlineReceipt_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
+    Protected Sub Obsalia_User_MailFaxReceipt_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
         ' The presenters are created in Init so they exist before Load calls LoadPageData.
         Me.membershipPresenter = New MembershipPresenter(Me)
         Me.receiptPresenter = New ReceiptPresenter(Me)
